@@ -1,0 +1,474 @@
+Imports System.IO.Ports
+Public Class Demo
+    Dim thread1 As New System.Threading.Thread(AddressOf get_img)
+    Dim thread4 As New System.Threading.Thread(AddressOf search_finger)
+    Dim thread_wt_label As New label_msg(AddressOf Uplabelstring)
+    Dim thread_wt_button As New buttton_en(AddressOf Upstatusbutton)
+
+    Public Sub open_Device()
+        Dim x As Integer = 255
+        Dim bpasswd(0 To 3) As Char
+        Dim text As String
+        Dim com_num_i As Integer
+        Dim all_serial_name() As String
+        Dim i As Integer
+
+        Try
+            ' Any handle left from an earlier open is closed before probing starts again.
+            APIt.ZAZCloseDeviceEx(init_form.hHandle(0))
+        Catch ex As Exception
+            MsgBox("Failed to close")
+        End Try
+        init_form.bcomusb_flag = 0
+        Try
+            x = APIt.ZAZOpenDeviceEx(init_form.hHandle, 0, 0, 0, 2, 0)
+            If (x = 0) Then
+                ' An open alone does not prove a sensor answers, so every successful open is
+                ' confirmed by a password handshake. On failure the handle is closed before the
+                ' next attempt, so hHandle(0) never stays open on a dead link.
+                x = APIt.ZAZVfyPwd(init_form.hHandle(0), -1, bpasswd)
+                If (x = 0) Then
+                    init_form.bcomusb_flag = 0
+                    GoTo open_end
+                Else
+                    APIt.ZAZCloseDeviceEx(init_form.hHandle(0))
+                End If
+            End If
+        Catch ex As Exception
+        End Try
+
+        ' Probe order is driver USB (mode 0), then driverless USB (mode 2), then serial ports. The
+        ' flag records which mode succeeded.
+        x = APIt.ZAZOpenDeviceEx(init_form.hHandle, 2, 0, 0, 2, 0)
+        If (x = 0) Then
+            x = APIt.ZAZVfyPwd(init_form.hHandle(0), -1, bpasswd)
+            If (x = 0) Then
+                init_form.bcomusb_flag = 2
+                GoTo open_end
+            Else
+                APIt.ZAZCloseDeviceEx(init_form.hHandle(0))
+            End If
+        End If
+
+        all_serial_name = SerialPort.GetPortNames()
+        For i = 0 To all_serial_name.Length - 1
+            ' The port number is taken from the last character of the port name, so COM3 gives 3.
+            ' Ports are tried from the end of the GetPortNames list backwards.
+            com_num_i = Microsoft.VisualBasic.Right(all_serial_name(all_serial_name.Length - 1 - i), 1)
+            init_form.com_num = com_num_i
+            ' On each port the rates are tried in the order 6, 1, 4, 2, 12. The first one whose
+            ' password check passes ends the whole search with the flag at 1.
+            x = APIt.ZAZOpenDeviceEx(init_form.hHandle, 1, com_num_i, 6, 2, 0)
+            If (x = 0) Then
+                x = APIt.ZAZVfyPwd(init_form.hHandle(0), -1, bpasswd)
+                If (x = 0) Then
+                    init_form.bcomusb_flag = 1
+                    Exit For
+                Else
+                    APIt.ZAZCloseDeviceEx(init_form.hHandle(0))
+                End If
+            End If
+            x = APIt.ZAZOpenDeviceEx(init_form.hHandle, 1, com_num_i, 1, 2, 0)
+            If (x = 0) Then
+                x = APIt.ZAZVfyPwd(init_form.hHandle(0), -1, bpasswd)
+                If (x = 0) Then
+                    init_form.bcomusb_flag = 1
+                    Exit For
+                Else
+                    APIt.ZAZCloseDeviceEx(init_form.hHandle(0))
+                End If
+            End If
+            x = APIt.ZAZOpenDeviceEx(init_form.hHandle, 1, com_num_i, 4, 2, 0)
+            If (x = 0) Then
+                x = APIt.ZAZVfyPwd(init_form.hHandle(0), -1, bpasswd)
+                If (x = 0) Then
+                    init_form.bcomusb_flag = 1
+                    Exit For
+                Else
+                    APIt.ZAZCloseDeviceEx(init_form.hHandle(0))
+                End If
+            End If
+            x = APIt.ZAZOpenDeviceEx(init_form.hHandle, 1, com_num_i, 2, 2, 0)
+            If (x = 0) Then
+                x = APIt.ZAZVfyPwd(init_form.hHandle(0), -1, bpasswd)
+                If (x = 0) Then
+                    init_form.bcomusb_flag = 1
+                    Exit For
+                Else
+                    APIt.ZAZCloseDeviceEx(init_form.hHandle(0))
+                End If
+            End If
+            x = APIt.ZAZOpenDeviceEx(init_form.hHandle, 1, com_num_i, 12, 2, 0)
+            If (x = 0) Then
+                x = APIt.ZAZVfyPwd(init_form.hHandle(0), -1, bpasswd)
+                If (x = 0) Then
+                    init_form.bcomusb_flag = 1
+                    Exit For
+                Else
+                    APIt.ZAZCloseDeviceEx(init_form.hHandle(0))
+                End If
+            End If
+            ' This is reached only when every rate on this port failed. A later port that succeeds
+            ' overwrites it with 1 through Exit For.
+            init_form.bcomusb_flag = 255
+        Next
+open_end:
+        ' The flag is 0 for driver USB, 2 for driverless USB and 1 for serial. Any other value is
+        ' reported as failure.
+        If (init_form.bcomusb_flag = 0) Then
+            If (init_form.language = 0) Then
+                text = "打开有驱USB通信成功!" + ChrW(&H221A) + ControlChars.NewLine + "传感器类型:" + init_form.finger_type
+            Else
+                text = "Finger Sensor Ready"
+            End If
+        ElseIf (init_form.bcomusb_flag = 2) Then
+            If (init_form.language = 0) Then
+                text = "打开无驱USB通信成功!" + ChrW(&H221A) + ControlChars.NewLine + "传感器类型:" + init_form.finger_type
+            Else
+                text = "Finger Sensor Ready"
+            End If
+        ElseIf (init_form.bcomusb_flag = 1) Then
+            If (init_form.language = 0) Then
+                text = "打开以串口通信成功!" + ChrW(&H221A) + ControlChars.NewLine + "传感器类型:" + init_form.finger_type
+            Else
+                text = "Open device Usart Success!" + ChrW(&H221A) + ControlChars.NewLine + "Sensor Type:" + init_form.finger_type
+            End If
+        Else
+            If (init_form.language = 0) Then
+                text = "打开设备失败,请检查通信端口和硬件设备及密码"
+            Else
+                text = "Open the equipment failure, please check the communication port and hardware equipment and password"
+            End If
+            label_msg_sz(text)
+        End If
+        label_msg_sz(text)
+    End Sub
+    Private Sub PictureBox1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox1.Click
+
+    End Sub
+    Private Sub Demo_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Me.CenterToParent()
+        open_Device()
+        ' Device details are read only when the flag is above 0, so the driver USB path never
+        ' fills DataBaseSize or level.
+        If init_form.bcomusb_flag > 0 Then
+            showhandinformation()
+        End If
+    End Sub
+
+    Private Sub ZAZDemo_FormClosed(sender As Object, e As FormClosedEventArgs) Handles MyBase.FormClosed
+        End
+    End Sub
+    ''' <summary>
+    ''' lxflag is cleared before the abort so a worker between calls stops looping. End then
+    ''' terminates the process.
+    ''' </summary>
+    Private Sub Demo_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
+        init_form.lxflag = False
+        thread1.Abort()
+        thread4.Abort()
+        End
+    End Sub
+
+    Private Delegate Sub label_msg(ByVal Target As Label, ByVal Text As String)
+    Private Delegate Sub buttton_en(ByVal Target As Button, ByVal Text As Boolean)
+
+#Region "Get_Image"
+    Public Sub get_img(lxflag As Boolean)
+        Dim x As Integer = 2
+        Dim time As Long = 0
+        ' One byte per pixel for a 256 by 288 image gives 73728 bytes, indexes 0 to 73727.
+        Dim bmp_data(0 To 73727) As Byte '256*288
+        Dim bit As Integer
+        Do
+            x = 2
+            Dim text As String = "Please put your finger to sensor!"
+            label_msg_sz(text)
+            ' ZAZGetImage returns 2 while no finger is present, so polling continues every 10 mS.
+            ' Any other code, success or error, leaves the loop.
+            While (x = 2)
+                time = Val(DateTime.Now.Millisecond)
+                x = APIt.ZAZGetImage(init_form.hHandle(0), -1)
+                ' Millisecond wraps every second, so one wrap is undone by adding 1000: a start of
+                ' 950 and an end of 20 give -930, corrected to 70 mS. A call lasting a second or
+                ' more is misreported, and only the last poll is timed.
+                time = Val(DateTime.Now.Millisecond) - time
+                If time < 0 Then
+                    time = time + 1000
+                End If
+                Threading.Thread.Sleep(10)
+            End While
+
+            If (x <> 0) Then
+                text = APIt.ZAZErr2Str(x)
+                label_msg_sz(text)
+                thread1.Abort()
+                Exit Do
+            End If
+            text = "Finger Data transfering...!"
+            label_msg_sz(text)
+            x = APIt.ZAZUpImage(init_form.hHandle(0), -1, bmp_data, bit)
+            If (x <> 0) Then
+                text = APIt.ZAZErr2Str(x)
+                label_msg_sz(text)
+                thread1.Abort()
+                Exit Do
+            End If
+
+            x = APIt.ZAZShowFingerData(init_form.img_handle, bmp_data)
+            If (x <> 0) Then
+                text = APIt.ZAZErr2Str(x)
+                label_msg_sz(text)
+                thread1.Abort()
+                Exit Do
+            End If
+            text = "Success! Get image used " & time & "mS ...!"
+            label_msg_sz(text)
+            init_form.Imgarray = bmp_data
+            init_form.imghaveflag = True
+            ' With lxflag False only one image is taken.
+            If init_form.lxflag = False Then
+                thread1.Abort()
+                Exit Do
+            End If
+            Threading.Thread.Sleep(100)
+        Loop
+    End Sub
+
+    Private Sub Uplabelstring(ByVal Target As Label, ByVal Text As String)
+        Target.Text = Text
+    End Sub
+    Private Sub label_msg_sz(ByVal tt As String)
+        ' The label is updated through Invoke because the callers run on worker threads. The call
+        ' waits until the UI thread has set the text.
+        Label4.Invoke(thread_wt_label, Label4, tt)
+    End Sub
+#End Region
+
+#Region "Serach_finger"
+    Public Sub search_finger()
+        Dim x As Integer = 2
+        Dim bmp_data(0 To 73727) As Byte
+        Dim score As Integer
+        Dim bit As Integer
+        Dim text As String
+        Dim time As Long = 0
+        Dim fingerid As Integer = 0
+
+        ' The match is cleared before each scan, so the login check needs a match from the latest
+        ' run.
+        init_form.bioid = -1
+
+        Do
+            If init_form.language = 0 Then
+                text = "请将手指平放在传感器上！"
+            Else
+                text = "Please place your finger on sensor！"
+            End If
+            button_status(False)
+            button_status_sz(Button3, False)
+            label_msg_sz(text)
+            x = 2
+            While x = 2
+                x = APIt.ZAZGetImage(init_form.hHandle(0), -1)
+                Threading.Thread.Sleep(10)
+            End While
+            If (x = 0) Then
+                If init_form.form_display_img = True Then
+                    x = APIt.ZAZUpImage(init_form.hHandle(0), -1, bmp_data, bit)
+                    If (x <> 0) Then
+                        Exit Sub
+                    End If
+                    If init_form.language = 0 Then
+                        text = "图像录入成功！" + ControlChars.NewLine + "正在上传...!"
+                    Else
+                        text = "Success！" + ControlChars.NewLine + "Image transfering...!"
+                    End If
+                    label_msg_sz(text)
+                    x = APIt.ZAZShowFingerData(init_form.img_handle, bmp_data)
+                    If (x <> 0) Then
+                        GoTo open_end
+                    End If
+                    Threading.Thread.Sleep(10)
+                End If
+
+                x = APIt.ZAZGenChar(init_form.hHandle(0), -1, 1)
+                If (x = 0) Then
+                    If init_form.language = 0 Then
+                        text = "图像录入成功,搜索中…… "
+                    Else
+                        text = "Success to enroll,Searching……"
+                    End If
+                    label_msg_sz(text)
+                    Threading.Thread.Sleep(10)
+                    time = Val(DateTime.Now.Millisecond)
+                    ' The search runs against feature buffer 1, filled by ZAZGenChar above,
+                    ' starting at page 0 and covering DataBaseSize entries.
+                    x = APIt.ZAZHighSpeedSearch(init_form.hHandle(0), -1, 1, 0, init_form.DataBaseSize, fingerid, score)
+                    time = Val(DateTime.Now.Millisecond) - time
+                    If time < 0 Then
+                        time = time + 1000
+                    End If
+                    If (x = 0) Then
+                        If init_form.language = 0 Then
+                            text = "找到相同手指！" & ChrW(&H221A) & "FingerID=" & fingerid & ControlChars.NewLine & "用时: " & time & "毫秒" & ControlChars.NewLine & "得分:" & score & ""
+                        Else
+                            ' Only this branch stores the match in bioid and ends the thread. With
+                            ' language 0 the match is only shown, and the loop goes on while
+                            ' lxflag holds.
+                            text = "Finger found! FingerID=" & fingerid & ControlChars.NewLine
+                            init_form.Imgarray = bmp_data
+                            init_form.imghaveflag = True
+                            init_form.bioid = fingerid & ControlChars.NewLine
+
+                            label_msg_sz(text)
+                            ' button_status clears imghaveflag, so the flag set just above is
+                            ' already False when the buttons come back.
+                            button_status(True)
+                            thread4.Abort()
+                            Exit Sub
+                        End If
+                        label_msg_sz(text)
+                        x = APIt.ZAZSetledsound(init_form.hHandle(0), -1, 0, &HFE, &HFE, &H80, 8)
+                    Else
+                        If init_form.language = 0 Then
+                            text = "没有找到相同的手指！" & ControlChars.NewLine & "用时: " & time & "毫秒"
+                        Else
+                            text = "Not find same finger！"
+                        End If
+                        label_msg_sz(text)
+                        x = APIt.ZAZSetledsound(init_form.hHandle(0), -1, &HAA, 0, &HAA, &H80, 8)
+                    End If
+                    ' Button3 sets lxflag to True, so scanning repeats every 500 mS until a match
+                    ' is found or the form closes.
+                    If init_form.lxflag = False Then
+                        Exit Do
+                    End If
+                    Threading.Thread.Sleep(500)
+                Else
+                    GoTo open_end
+                End If
+            Else
+' This is the shared exit for capture, display and feature errors. It shows the device error text,
+' re-enables the buttons and ends the thread.
+open_end:
+                text = APIt.ZAZErr2Str(x)
+                label_msg_sz(text)
+                x = APIt.ZAZSetledsound(init_form.hHandle(0), -1, &HAA, 0, &HAA, &H80, 8)
+                button_status(True)
+                thread4.Abort()
+                Exit Sub
+            End If
+
+        Loop
+        button_status(True)
+        thread4.Abort()
+        Exit Sub
+    End Sub
+
+    Private Sub Upstatusbutton(ByVal Target As Button, ByVal Text As Boolean)
+        Target.Enabled = Text
+    End Sub
+    Private Sub button_status(ByVal tt As Boolean)
+        button_status_sz(Button1, tt)
+        button_status_sz(Button3, tt)
+        init_form.imghaveflag = False
+    End Sub
+    Private Sub button_status_sz(ByVal button_name As Object, ByVal temp As Boolean)
+        button_name.Invoke(thread_wt_button, button_name, temp)
+    End Sub
+#End Region
+
+#Region "CMD_Demo"
+    Private Sub showhandinformation()
+        Dim nRet As Integer = 255
+        Dim buffer(512) As Byte
+        Dim temp As String
+        Dim temp1 As String
+        Dim temp2 As String
+        Dim temp3 As String
+
+        temp3 = ""
+
+        nRet = APIt.ZAZReadInfPage(init_form.hHandle(0), -1, buffer)
+        If (nRet <> 0) Then
+            temp = APIt.ZAZErr2Str(nRet)
+            label_msg_sz(temp)
+        Else
+            ' Fields in the info page are big-endian 16-bit pairs. Bytes 4 and 5 as 3 and 232 give
+            ' a database size of 1000.
+            init_form.DataBaseSize = buffer(4) * 256 + buffer(5) & ControlChars.NewLine
+            temp = init_form.handiofo_temp1 & init_form.DataBaseSize & ControlChars.NewLine
+
+            temp = temp + init_form.handiofo_temp2 & buffer(6) * 256 + buffer(7) & ControlChars.NewLine
+
+            temp = temp + init_form.handiofo_temp3 + Hex(buffer(8)) + Hex(buffer(9)) + _
+            Hex(buffer(10)) + Hex(buffer(11)) & ControlChars.NewLine
+            ' The packet size is 32 shifted by the stored exponent, so 2 gives 128 bytes.
+            Dim packetsize As Integer = buffer(12) * 256 + buffer(13)
+            temp = temp + "数据包大小：" + (Math.Pow(2, packetsize) * 32).ToString & ControlChars.NewLine
+            ' The baud rate is stored as a multiple of 9600, so 6 gives 57600.
+            Dim BaudSet As Integer = buffer(14) * 256 + buffer(15)
+            temp = temp + "波特率：" + (BaudSet * 9600).ToString & ControlChars.NewLine
+
+            ' Bytes 28 to 35 and 36 to 43 are read as 8-character ASCII texts, and bytes 44 to 50
+            ' as a 7-character text.
+            temp = temp + init_form.handiofo_temp4 + CStr((Chr(Int(buffer(28)))) + (Chr(Int(buffer(29)))) + (Chr(Int(buffer(30)))) + (Chr(Int(buffer(31)))) + _
+              (Chr(Int(buffer(32)))) + (Chr(Int(buffer(33)))) + (Chr(Int(buffer(34)))) + (Chr(Int(buffer(35))))) & ControlChars.NewLine
+
+            temp = temp + init_form.handiofo_temp5 + CStr((Chr(Int(buffer(36)))) + (Chr(Int(buffer(37)))) + (Chr(Int(buffer(38)))) + (Chr(Int(buffer(39)))) + _
+              (Chr(Int(buffer(40)))) + (Chr(Int(buffer(41)))) + (Chr(Int(buffer(42)))) + (Chr(Int(buffer(43))))) & ControlChars.NewLine
+
+            temp = temp + init_form.handiofo_temp6 + CStr((Chr(Int(buffer(44)))) + (Chr(Int(buffer(45)))) + (Chr(Int(buffer(46)))) + (Chr(Int(buffer(47)))) + _
+              (Chr(Int(buffer(48)))) + (Chr(Int(buffer(49)))) + (Chr(Int(buffer(50)))))
+
+            temp1 = (Math.Pow(2, buffer(12) * 256 + buffer(13)) * 32).ToString + "Bytes"
+            temp2 = CInt((buffer(14) * 256 + buffer(15)) * 9600)
+            temp3 = CInt(buffer(6) * 256 + buffer(7))
+
+            Dim thread_combox1 As New thread_combox_my
+            init_form.level = Val(temp3)
+            init_form.SPackSize = temp1
+            init_form.SBaud = temp2
+        End If
+    End Sub
+#End Region
+
+#Region "Create DataBase"
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        Dim username As String
+        Dim password As String
+        username = TextBox1.Text
+        password = TextBox2.Text
+        ' Checks run in order: empty fields, then a missing finger match, then credentials
+        ' together with finger ID 1.
+        If username.Length = 0 Or password.Length = 0 Then
+            MsgBox("Please enter Username and Password")
+        ElseIf init_form.bioid = -1 Then
+            MsgBox("Please verify Your Finger")
+        ElseIf username = "admin" And password = "admin@123" And init_form.bioid = 1 Then
+            MsgBox("Login Success!!!")
+        ElseIf username <> "admin" Or password <> "admin@123" Then
+            MsgBox("Username Or Password incorrect!")
+        Else
+            MsgBox("Invalid User!")
+        End If
+
+
+    End Sub
+
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+        init_form.lxflag = True
+        Try
+            ' A Thread object can be started only once, so a second Start throws. The catch
+            ' replaces it with a fresh thread for the next verify run.
+            thread4.Start()
+        Catch
+            thread4 = New System.Threading.Thread(AddressOf search_finger)
+            thread4.Start()
+        End Try
+    End Sub
+
+#End Region
+
+End Class
