@@ -34,7 +34,14 @@ Partial Class Demo
         Me.TextBox2 = New System.Windows.Forms.TextBox()
         Me.Button1 = New System.Windows.Forms.Button()
         Me.Button3 = New System.Windows.Forms.Button()
+        Me.MenuStrip1 = New System.Windows.Forms.MenuStrip()
+        Me.DeviceToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.OpenDeviceToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.CollectSamplesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.NotepadToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.UserAddressToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.MenuStrip1.SuspendLayout()
         Me.SuspendLayout()
         '
         'Timer1
@@ -118,6 +125,46 @@ Partial Class Demo
         Me.Button3.Text = "Verify"
         Me.Button3.UseVisualStyleBackColor = True
         '
+        'MenuStrip1
+        '
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.DeviceToolStripMenuItem})
+        Me.MenuStrip1.Location = New System.Drawing.Point(0, 0)
+        Me.MenuStrip1.Name = "MenuStrip1"
+        Me.MenuStrip1.Size = New System.Drawing.Size(591, 24)
+        Me.MenuStrip1.TabIndex = 10
+        Me.MenuStrip1.Text = "MenuStrip1"
+        '
+        'DeviceToolStripMenuItem
+        '
+        Me.DeviceToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.OpenDeviceToolStripMenuItem, Me.CollectSamplesToolStripMenuItem, Me.NotepadToolStripMenuItem, Me.UserAddressToolStripMenuItem})
+        Me.DeviceToolStripMenuItem.Name = "DeviceToolStripMenuItem"
+        Me.DeviceToolStripMenuItem.Size = New System.Drawing.Size(54, 20)
+        Me.DeviceToolStripMenuItem.Text = "Device"
+        '
+        'OpenDeviceToolStripMenuItem
+        '
+        Me.OpenDeviceToolStripMenuItem.Name = "OpenDeviceToolStripMenuItem"
+        Me.OpenDeviceToolStripMenuItem.Size = New System.Drawing.Size(180, 22)
+        Me.OpenDeviceToolStripMenuItem.Text = "Open device..."
+        '
+        'CollectSamplesToolStripMenuItem
+        '
+        Me.CollectSamplesToolStripMenuItem.Name = "CollectSamplesToolStripMenuItem"
+        Me.CollectSamplesToolStripMenuItem.Size = New System.Drawing.Size(180, 22)
+        Me.CollectSamplesToolStripMenuItem.Text = "Collect samples..."
+        '
+        'NotepadToolStripMenuItem
+        '
+        Me.NotepadToolStripMenuItem.Name = "NotepadToolStripMenuItem"
+        Me.NotepadToolStripMenuItem.Size = New System.Drawing.Size(180, 22)
+        Me.NotepadToolStripMenuItem.Text = "Notepad..."
+        '
+        'UserAddressToolStripMenuItem
+        '
+        Me.UserAddressToolStripMenuItem.Name = "UserAddressToolStripMenuItem"
+        Me.UserAddressToolStripMenuItem.Size = New System.Drawing.Size(180, 22)
+        Me.UserAddressToolStripMenuItem.Text = "User address..."
+        '
         'Demo
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(8.0!, 16.0!)
@@ -132,12 +179,16 @@ Partial Class Demo
         Me.Controls.Add(Me.Label3)
         Me.Controls.Add(Me.Label2)
         Me.Controls.Add(Me.Label1)
+        Me.Controls.Add(Me.MenuStrip1)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.MainMenuStrip = Me.MenuStrip1
         Me.Margin = New System.Windows.Forms.Padding(4)
         Me.MaximizeBox = False
         Me.Name = "Demo"
         Me.Text = "ElmeFen Demo"
         CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.MenuStrip1.ResumeLayout(False)
+        Me.MenuStrip1.PerformLayout()
         Me.ResumeLayout(False)
         Me.PerformLayout()
 
@@ -152,4 +203,10 @@ Partial Class Demo
     Friend WithEvents TextBox2 As System.Windows.Forms.TextBox
     Friend WithEvents Button1 As System.Windows.Forms.Button
     Friend WithEvents Button3 As System.Windows.Forms.Button
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents DeviceToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OpenDeviceToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CollectSamplesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NotepadToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents UserAddressToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
 End Class

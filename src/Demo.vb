@@ -19,7 +19,7 @@ Public Class Demo
         Catch ex As Exception
             MsgBox("Failed to close")
         End Try
-        init_form.bcomusb_flag = 0
+        init_form.bcomusb_flag = 255
         Try
             x = APIt.ZAZOpenDeviceEx(init_form.hHandle, 0, 0, 0, 2, 0)
             If (x = 0) Then
@@ -144,14 +144,18 @@ open_end:
         label_msg_sz(text)
     End Sub
     Private Sub PictureBox1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox1.Click
-
+        Try
+            thread1.Start()
+        Catch
+            thread1 = New System.Threading.Thread(AddressOf get_img)
+            thread1.Start()
+        End Try
     End Sub
     Private Sub Demo_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.CenterToParent()
         open_Device()
-        ' Device details are read only when the flag is above 0, so the driver USB path never
-        ' fills DataBaseSize or level.
-        If init_form.bcomusb_flag > 0 Then
+        ' Device details are read whenever a link opened: 0 driver USB, 1 serial, 2 driverless USB.
+        If init_form.bcomusb_flag >= 0 And init_form.bcomusb_flag <= 2 Then
             showhandinformation()
         End If
     End Sub
@@ -469,6 +473,28 @@ open_end:
         End Try
     End Sub
 
+#End Region
+
+#Region "Menu"
+    Private Sub OpenDeviceToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenDeviceToolStripMenuItem.Click
+        Form_com.ShowDialog()
+        ' Form_com's open button sets the flag to -1; its cancel leaves it as it was.
+        If init_form.bcomusb_flag = -1 Then
+            Demo_Load(sender, e)
+        End If
+    End Sub
+
+    Private Sub CollectSamplesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CollectSamplesToolStripMenuItem.Click
+        Finger_DB.ShowDialog()
+    End Sub
+
+    Private Sub NotepadToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NotepadToolStripMenuItem.Click
+        padtext.ShowDialog()
+    End Sub
+
+    Private Sub UserAddressToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UserAddressToolStripMenuItem.Click
+        useradd.ShowDialog()
+    End Sub
 #End Region
 
 End Class

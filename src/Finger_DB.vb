@@ -25,7 +25,7 @@ Public Class Finger_DB
 
     Private Sub Finger_DB_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         TextBox2.Text = Application.StartupPath
-        PictureBox1.Image = Image.FromFile(Application.StartupPath & "\logo.bmp")
+        PictureBox1.Image = Image.FromFile(Application.StartupPath & "/logo.bmp")
         ' The handle is kept so the capture thread can pass it to ZAZShowFingerData without
         ' reading the control.
         my_handle = PictureBox1.Handle
@@ -34,7 +34,7 @@ Public Class Finger_DB
 
     Private Sub Button_caiji_lx_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_caiji_lx.Click
         lxflag = 0
-        PictureBox1.Image = Image.FromFile(Application.StartupPath & "\logo.bmp")
+        PictureBox1.Image = Image.FromFile(Application.StartupPath & "/logo.bmp")
         my_count = Val(TextBox1.Text)
         '调用线程成员函数开始采集指纹图像
 
@@ -147,7 +147,7 @@ Public Class Finger_DB
 
     Private Sub Button_caiji_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_caiji.Click
         lxflag = 0
-        PictureBox1.Image = Image.FromFile(Application.StartupPath & "\logo.bmp")
+        PictureBox1.Image = Image.FromFile(Application.StartupPath & "/logo.bmp")
         ' A count of 1 makes get_img run its loop once.
         my_count = 1
 

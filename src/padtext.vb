@@ -85,12 +85,13 @@ Public Class padtext
 
 
         ' Splitting on single spaces means a double space gives an empty token, which fails the
-        ' hex check below.
+        ' hex check below. iLen counts the pairs, leaving out the empty token after a final space.
         tempStr = Split(TextBox2.Text, " ")
         iLen = UBound(tempStr)
+        If tempStr(iLen) <> "" Then iLen = iLen + 1
 
 
-        If iLen > 33 Then
+        If iLen > 32 Then
             If language = 0 Then
                 MsgBox("输入数据超过32bytes，请修正")
 
