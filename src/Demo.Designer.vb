@@ -120,7 +120,7 @@ Partial Class Demo
         '
         Me.Button3.Location = New System.Drawing.Point(443, 235)
         Me.Button3.Name = "Button3"
-        Me.Button3.Size = New System.Drawing.Size(75, 23)
+        Me.Button3.Size = New System.Drawing.Size(75, 25)
         Me.Button3.TabIndex = 9
         Me.Button3.Text = "Verify"
         Me.Button3.UseVisualStyleBackColor = True

@@ -23,10 +23,6 @@
 #define IMG_W 256
 #define IMG_H 288
 #define IMG_SIZE (IMG_W * IMG_H)
-#define BLOCK 16
-#define BLOCKS_X (IMG_W / BLOCK)
-#define BLOCKS_Y (IMG_H / BLOCK)
-#define FEATURES (BLOCKS_X * BLOCKS_Y * 2)
 #define MATCH_THRESHOLD 60
 #define PAGE_COUNT 16
 #define PAGE_SIZE 32
@@ -39,7 +35,7 @@ static int32_t open_handle = 0;
 static int32_t next_handle = 1;
 static uint8_t image[IMG_SIZE];
 static int image_taken = 0;
-static double char_buffer[2][FEATURES];
+static double char_buffer[2][IMG_SIZE];
 static int char_ready[2] = { 0, 0 };
 
 /* The sensor folder, or NULL when none is attached. */
@@ -122,14 +118,13 @@ static int load_bmp(const char *name, uint8_t *pixels)
 }
 
 /*
- * Features are the ridge orientation field: for each 16 x 16 block, the doubled-angle vector of
- * its gradients, weighted by how strongly they agree. Returns -1 for an image with too little
- * variation to hold a print.
+ * Features are the image's pixel values with their mean removed. Returns -1 for an image with too
+ * little variation to hold a print.
  */
 static int make_features(const uint8_t *pixels, double *features)
 {
     double sum = 0, sum2 = 0, mean;
-    int bx, by, x, y, i;
+    int i;
 
     for (i = 0; i < IMG_SIZE; i++) {
         sum += pixels[i];
@@ -138,32 +133,17 @@ static int make_features(const uint8_t *pixels, double *features)
     mean = sum / IMG_SIZE;
     if (sum2 / IMG_SIZE - mean * mean < 100.0)
         return -1;
-    for (by = 0; by < BLOCKS_Y; by++)
-        for (bx = 0; bx < BLOCKS_X; bx++) {
-            double gxx = 0, gxy = 0, energy = 0;
-            for (y = by * BLOCK; y < (by + 1) * BLOCK; y++)
-                for (x = bx * BLOCK; x < (bx + 1) * BLOCK; x++) {
-                    int xl = x > 0 ? x - 1 : x, xr = x < IMG_W - 1 ? x + 1 : x;
-                    int yu = y > 0 ? y - 1 : y, yd = y < IMG_H - 1 ? y + 1 : y;
-                    double gx = pixels[y * IMG_W + xr] - pixels[y * IMG_W + xl];
-                    double gy = pixels[yd * IMG_W + x] - pixels[yu * IMG_W + x];
-                    gxx += gx * gx - gy * gy;
-                    gxy += 2 * gx * gy;
-                    energy += gx * gx + gy * gy;
-                }
-            i = 2 * (by * BLOCKS_X + bx);
-            features[i] = energy > 0 ? gxx / energy : 0;
-            features[i + 1] = energy > 0 ? gxy / energy : 0;
-        }
+    for (i = 0; i < IMG_SIZE; i++)
+        features[i] = pixels[i] - mean;
     return 0;
 }
 
-/* 0 to 100: how closely two orientation fields agree. */
+/* 0 to 100: the correlation of two prints' features, below 0 counting as 0. */
 static int32_t match_score(const double *a, const double *b)
 {
     double dot = 0, na = 0, nb = 0;
     int i;
-    for (i = 0; i < FEATURES; i++) {
+    for (i = 0; i < IMG_SIZE; i++) {
         dot += a[i] * b[i];
         na += a[i] * a[i];
         nb += b[i] * b[i];
@@ -316,7 +296,7 @@ int32_t ZAZHighSpeedSearch(int32_t pHandle, int32_t nAddr, int32_t iBufferID, in
                            int32_t iPageNum, int32_t *iMbAddress, int64_t *iscore)
 {
     static uint8_t enrolled[IMG_SIZE];
-    double features[FEATURES];
+    static double features[IMG_SIZE];
     int32_t page, score, best_page = -1, best_score = -1;
     char name[32];
 
