@@ -148,7 +148,7 @@ static int32_t match_score(const double *a, const double *b)
         na += a[i] * a[i];
         nb += b[i] * b[i];
     }
-    if (na == 0 || nb == 0 || dot <= 0)
+    if (dot <= 0)
         return 0;
     return (int32_t)(100.0 * dot / sqrt(na * nb) + 0.5);
 }

@@ -90,8 +90,8 @@ Public Class DemoTests
         WaitUntil(Function() LabelText() = "Please put your finger to sensor!", "the prompt")
         PutFinger(AddressOf Slant)
         WaitUntil(Function() LabelText().StartsWith("Success! Get image used "), "the image")
+        WaitForWorker(Main, "thread1")
         Assert.Equal(CByte(Slant(5, 0)), init_form.Imgarray(5))
         Assert.Equal(CByte(Slant(7, 287)), init_form.Imgarray(287 * 256 + 7))
-        WaitForWorker(Main, "thread1")
     End Sub
 End Class
