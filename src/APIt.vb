@@ -70,9 +70,9 @@ Module APIt
 
 #Region " zazintf"
 
-    Declare Function ZAZGetUSBDevNum Lib "ZAZAPIt.DLL" (ByRef iNums As Long) As Long
+    Declare Function ZAZGetUSBDevNum Lib "ZAZAPIt.DLL" (ByRef iNums As Int32) As Int32
 
-    Declare Function ZAZGetUDiskNum Lib "ZAZAPIt.DLL" (ByRef iNums As Long) As Long
+    Declare Function ZAZGetUDiskNum Lib "ZAZAPIt.DLL" (ByRef iNums As Int32) As Int32
 
     ''' <summary>
     ''' The handle is passed as an Int32 array, so the DLL receives a pointer to element 0 and can
@@ -80,7 +80,7 @@ Module APIt
     ''' </summary>
     Declare Function ZAZOpenDeviceEx Lib "ZAZAPIt.dll" (ByVal pHandle() As Int32, ByVal nDeviceType As Int32, ByVal iCom As Int32, ByVal iBaud As Int32, ByVal nPackageSize As Int32, ByVal iDevNum As Int32) As Int32
 
-    Declare Function ZAZCloseDeviceEx Lib "ZAZAPIt.DLL" (ByVal iHandle As Long) As Long
+    Declare Function ZAZCloseDeviceEx Lib "ZAZAPIt.DLL" (ByVal iHandle As Int32) As Int32
 
     Declare Function ZAZErr2Str Lib "ZAZAPIt.dll" (ByVal nErrCode As Int32) As String
 

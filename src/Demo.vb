@@ -52,9 +52,9 @@ Public Class Demo
 
         all_serial_name = SerialPort.GetPortNames()
         For i = 0 To all_serial_name.Length - 1
-            ' The port number is taken from the last character of the port name, so COM3 gives 3.
+            ' The port number is taken from the digits that end the port name, so COM12 gives 12.
             ' Ports are tried from the end of the GetPortNames list backwards.
-            com_num_i = Microsoft.VisualBasic.Right(all_serial_name(all_serial_name.Length - 1 - i), 1)
+            com_num_i = System.Text.RegularExpressions.Regex.Match(all_serial_name(all_serial_name.Length - 1 - i), "\d+$").Value
             init_form.com_num = com_num_i
             ' On each port the rates are tried in the order 6, 1, 4, 2, 12. The first one whose
             ' password check passes ends the whole search with the flag at 1.
@@ -281,7 +281,7 @@ open_end:
                 If init_form.form_display_img = True Then
                     x = APIt.ZAZUpImage(init_form.hHandle(0), -1, bmp_data, bit)
                     If (x <> 0) Then
-                        Exit Sub
+                        GoTo open_end
                     End If
                     If init_form.language = 0 Then
                         text = "图像录入成功！" + ControlChars.NewLine + "正在上传...!"
@@ -316,10 +316,11 @@ open_end:
                     If (x = 0) Then
                         If init_form.language = 0 Then
                             text = "找到相同手指！" & ChrW(&H221A) & "FingerID=" & fingerid & ControlChars.NewLine & "用时: " & time & "毫秒" & ControlChars.NewLine & "得分:" & score & ""
+                            ' With language 0 the match is stored and lxflag cleared, so the loop
+                            ' ends below once the match is shown.
+                            init_form.bioid = fingerid
+                            init_form.lxflag = False
                         Else
-                            ' Only this branch stores the match in bioid and ends the thread. With
-                            ' language 0 the match is only shown, and the loop goes on while
-                            ' lxflag holds.
                             text = "Finger found! FingerID=" & fingerid & ControlChars.NewLine
                             init_form.Imgarray = bmp_data
                             init_form.imghaveflag = True
@@ -353,8 +354,8 @@ open_end:
                     GoTo open_end
                 End If
             Else
-' This is the shared exit for capture, display and feature errors. It shows the device error text,
-' re-enables the buttons and ends the thread.
+' This is the shared exit for capture, upload, display and feature errors. It shows the device
+' error text, re-enables the buttons and ends the thread.
 open_end:
                 text = APIt.ZAZErr2Str(x)
                 label_msg_sz(text)
@@ -445,14 +446,14 @@ open_end:
         username = TextBox1.Text
         password = TextBox2.Text
         ' Checks run in order: empty fields, then a missing finger match, then credentials
-        ' together with finger ID 1.
+        ' together with finger ID 1. The account is the Username and Password of App.config.
         If username.Length = 0 Or password.Length = 0 Then
             MsgBox("Please enter Username and Password")
         ElseIf init_form.bioid = -1 Then
             MsgBox("Please verify Your Finger")
-        ElseIf username = "admin" And password = "admin@123" And init_form.bioid = 1 Then
+        ElseIf username = ConfigurationManager.AppSettings("Username") And password = ConfigurationManager.AppSettings("Password") And init_form.bioid = 1 Then
             MsgBox("Login Success!!!")
-        ElseIf username <> "admin" Or password <> "admin@123" Then
+        ElseIf username <> ConfigurationManager.AppSettings("Username") Or password <> ConfigurationManager.AppSettings("Password") Then
             MsgBox("Username Or Password incorrect!")
         Else
             MsgBox("Invalid User!")

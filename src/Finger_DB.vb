@@ -85,7 +85,7 @@ Public Class Finger_DB
             label_msg_sz(imgnummsg)
             Thread.Sleep(200)
             my_count = my_count - 1
-        Loop While Not my_count = 0
+        Loop While my_count > 0
         button_status(True)
         thread1.Abort()
 

@@ -5,9 +5,9 @@ Public Class padtext
         Dim status As Integer = 2
         Dim temp As Integer
         Dim data(0 To 31) As Byte
-        ' The notepad has pages 0 to 15. An out-of-range page shows a message and closes the whole
-        ' form.
-        If (TextBox1.Text < 0 Or TextBox1.Text > 15) Then
+        ' The notepad has pages 0 to 15. An out-of-range or non-numeric page shows a message and
+        ' closes the whole form.
+        If (Not IsNumeric(TextBox1.Text) OrElse TextBox1.Text < 0 OrElse TextBox1.Text > 15) Then
             If language = 0 Then
                 MsgBox("请输入0-15之间的整数")
             Else
@@ -70,7 +70,7 @@ Public Class padtext
         Dim Temp_1 As String
         Dim rule_str As New Regex("[A-Fa-f0-9]+$")
         Dim Temp_val As Boolean
-        If (TextBox1.Text < 0 Or TextBox1.Text > 15) Then
+        If (Not IsNumeric(TextBox1.Text) OrElse TextBox1.Text < 0 OrElse TextBox1.Text > 15) Then
             If language = 0 Then
                 MsgBox("请输入0-15之间的整数")
 

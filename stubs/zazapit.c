@@ -187,7 +187,7 @@ int32_t ZAZOpenDeviceEx(int32_t *pHandle, int32_t nDeviceType, int32_t iCom, int
     return OK;
 }
 
-int64_t ZAZCloseDeviceEx(int64_t iHandle)
+int32_t ZAZCloseDeviceEx(int32_t iHandle)
 {
     if (open_handle == 0 || iHandle != open_handle)
         return COMM_ERR;

@@ -20,12 +20,12 @@ Public Class DemoTests
         Reopen("udisk")
         Assert.Equal(2, init_form.bcomusb_flag)
 
-        Dim ports = IO.Ports.SerialPort.GetPortNames()
-        Reopen("com" & Right(ports.Last(), 1) & ":12")
+        Dim port = Text.RegularExpressions.Regex.Match(IO.Ports.SerialPort.GetPortNames().Last(), "\d+$").Value
+        Reopen("com" & port & ":12")
         Assert.StartsWith("Open device Usart Success!", LabelText())
         Assert.Equal(1, init_form.bcomusb_flag)
 
-        Reopen("com" & Right(ports.Last(), 1) & ":99")
+        Reopen("com" & port & ":99")
         Assert.Equal(Failure, LabelText())
         Assert.Equal(255, init_form.bcomusb_flag)
 
@@ -44,6 +44,18 @@ Public Class DemoTests
         Assert.Equal(1, init_form.bioid)
         WaitForWorker(Main, "thread4")
         Assert.True(Ui(Function() Main.Button3.Enabled))
+
+        ' With language 0 the match is kept and the scan ends as well.
+        init_form.language = 0
+        Try
+            init_form.bioid = -1
+            Ui(Sub() Main.Button3.PerformClick())
+            WaitForWorker(Main, "thread4")
+            Assert.StartsWith("找到相同手指！", LabelText())
+            Assert.Equal(1, init_form.bioid)
+        Finally
+            init_form.language = 1
+        End Try
     End Sub
 
     <Fact>

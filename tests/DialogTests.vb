@@ -56,7 +56,13 @@ Public Class DialogTests
         Ui(Sub() dialog.Button_caiji.PerformClick())
         WaitUntil(Function() Ui(Function() dialog.img_num_lx.Text) = "000004", "one more image")
         WaitForWorker(dialog, "thread1")
-        Assert.Equal({"000000.bmp", "000001.bmp", "000002.bmp", "000003.bmp"}, Directory.GetFiles(folder).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f))
+        ' A count of 0 takes one image and stops.
+        Ui(Sub()
+               dialog.TextBox1.Text = "0"
+               dialog.Button_caiji_lx.PerformClick()
+           End Sub)
+        WaitForWorker(dialog, "thread1")
+        Assert.Equal({"000000.bmp", "000001.bmp", "000002.bmp", "000003.bmp", "000004.bmp"}, Directory.GetFiles(folder).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f))
         Assert.Equal(File.ReadAllBytes(Path.Combine(SensorFolder, "finger.bmp")).Skip(1078), File.ReadAllBytes(Path.Combine(folder, "000000.bmp")).Skip(1078))
         Ui(Sub() dialog.Button_quit.PerformClick())
         WaitForDialogToClose()
@@ -121,6 +127,11 @@ Public Class DialogTests
         Assert.Equal("Please enter an integer between 0-15", MessageOf(Sub() dialog.Button1.PerformClick()))
         WaitForDialogToClose()
         WaitForDialogToClose()
+
+        dialog = OpenDialog(Of padtext)(Main.NotepadToolStripMenuItem)
+        Ui(Sub() dialog.TextBox1.Text = "")
+        Assert.Equal("Please enter an integer between 0-15", MessageOf(Sub() dialog.Button3.PerformClick()))
+        WaitForDialogToClose()
     End Sub
 
     <Fact>
@@ -136,12 +147,14 @@ Public Class DialogTests
 
         dialog = OpenDialog(Of useradd)(Main.UserAddressToolStripMenuItem)
         Assert.Equal("1", Ui(Function() dialog.TextBox1.Text))
-        Ui(Sub()
-               dialog.TextBox1.Text = "1001"
-               dialog.Button1.PerformClick()
-           End Sub)
-        Assert.True(Ui(Function() dialog.Visible))
-        Assert.False(init_form.form_fingeradd_flag)
+        For Each address In {"1001", "abc"}
+            Ui(Sub()
+                   dialog.TextBox1.Text = address
+                   dialog.Button1.PerformClick()
+               End Sub)
+            Assert.True(Ui(Function() dialog.Visible))
+            Assert.False(init_form.form_fingeradd_flag)
+        Next
         Assert.Equal(1, init_form.form_fingeradd_addr)
         Ui(Sub() dialog.Button2.PerformClick())
         WaitForDialogToClose()
