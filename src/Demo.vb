@@ -21,14 +21,14 @@ Public Class Demo
         End Try
         init_form.bcomusb_flag = 255
         Try
-            x = APIt.ZAZOpenDeviceEx(init_form.hHandle, 0, 0, 0, 2, 0)
-            If (x = 0) Then
+            x = APIt.ZAZOpenDeviceEx(init_form.hHandle, APIt.DEVICE_USB, 0, 0, 2, 0)
+            If (x = APIt.ZAZ_OK) Then
                 ' An open alone does not prove a sensor answers, so every successful open is
                 ' confirmed by a password handshake. On failure the handle is closed before the
                 ' next attempt, so hHandle(0) never stays open on a dead link.
-                x = APIt.ZAZVfyPwd(init_form.hHandle(0), -1, bpasswd)
-                If (x = 0) Then
-                    init_form.bcomusb_flag = 0
+                x = APIt.ZAZVfyPwd(init_form.hHandle(0), APIt.DevAddr, bpasswd)
+                If (x = APIt.ZAZ_OK) Then
+                    init_form.bcomusb_flag = APIt.DEVICE_USB
                     GoTo open_end
                 Else
                     APIt.ZAZCloseDeviceEx(init_form.hHandle(0))
@@ -39,11 +39,11 @@ Public Class Demo
 
         ' Probe order is driver USB (mode 0), then driverless USB (mode 2), then serial ports. The
         ' flag records which mode succeeded.
-        x = APIt.ZAZOpenDeviceEx(init_form.hHandle, 2, 0, 0, 2, 0)
-        If (x = 0) Then
-            x = APIt.ZAZVfyPwd(init_form.hHandle(0), -1, bpasswd)
-            If (x = 0) Then
-                init_form.bcomusb_flag = 2
+        x = APIt.ZAZOpenDeviceEx(init_form.hHandle, APIt.DEVICE_UDisk, 0, 0, 2, 0)
+        If (x = APIt.ZAZ_OK) Then
+            x = APIt.ZAZVfyPwd(init_form.hHandle(0), APIt.DevAddr, bpasswd)
+            If (x = APIt.ZAZ_OK) Then
+                init_form.bcomusb_flag = APIt.DEVICE_UDisk
                 GoTo open_end
             Else
                 APIt.ZAZCloseDeviceEx(init_form.hHandle(0))
@@ -58,51 +58,51 @@ Public Class Demo
             init_form.com_num = com_num_i
             ' On each port the rates are tried in the order 6, 1, 4, 2, 12. The first one whose
             ' password check passes ends the whole search with the flag at 1.
-            x = APIt.ZAZOpenDeviceEx(init_form.hHandle, 1, com_num_i, 6, 2, 0)
-            If (x = 0) Then
-                x = APIt.ZAZVfyPwd(init_form.hHandle(0), -1, bpasswd)
-                If (x = 0) Then
-                    init_form.bcomusb_flag = 1
+            x = APIt.ZAZOpenDeviceEx(init_form.hHandle, APIt.DEVICE_COM, com_num_i, 6, 2, 0)
+            If (x = APIt.ZAZ_OK) Then
+                x = APIt.ZAZVfyPwd(init_form.hHandle(0), APIt.DevAddr, bpasswd)
+                If (x = APIt.ZAZ_OK) Then
+                    init_form.bcomusb_flag = APIt.DEVICE_COM
                     Exit For
                 Else
                     APIt.ZAZCloseDeviceEx(init_form.hHandle(0))
                 End If
             End If
-            x = APIt.ZAZOpenDeviceEx(init_form.hHandle, 1, com_num_i, 1, 2, 0)
-            If (x = 0) Then
-                x = APIt.ZAZVfyPwd(init_form.hHandle(0), -1, bpasswd)
-                If (x = 0) Then
-                    init_form.bcomusb_flag = 1
+            x = APIt.ZAZOpenDeviceEx(init_form.hHandle, APIt.DEVICE_COM, com_num_i, 1, 2, 0)
+            If (x = APIt.ZAZ_OK) Then
+                x = APIt.ZAZVfyPwd(init_form.hHandle(0), APIt.DevAddr, bpasswd)
+                If (x = APIt.ZAZ_OK) Then
+                    init_form.bcomusb_flag = APIt.DEVICE_COM
                     Exit For
                 Else
                     APIt.ZAZCloseDeviceEx(init_form.hHandle(0))
                 End If
             End If
-            x = APIt.ZAZOpenDeviceEx(init_form.hHandle, 1, com_num_i, 4, 2, 0)
-            If (x = 0) Then
-                x = APIt.ZAZVfyPwd(init_form.hHandle(0), -1, bpasswd)
-                If (x = 0) Then
-                    init_form.bcomusb_flag = 1
+            x = APIt.ZAZOpenDeviceEx(init_form.hHandle, APIt.DEVICE_COM, com_num_i, 4, 2, 0)
+            If (x = APIt.ZAZ_OK) Then
+                x = APIt.ZAZVfyPwd(init_form.hHandle(0), APIt.DevAddr, bpasswd)
+                If (x = APIt.ZAZ_OK) Then
+                    init_form.bcomusb_flag = APIt.DEVICE_COM
                     Exit For
                 Else
                     APIt.ZAZCloseDeviceEx(init_form.hHandle(0))
                 End If
             End If
-            x = APIt.ZAZOpenDeviceEx(init_form.hHandle, 1, com_num_i, 2, 2, 0)
-            If (x = 0) Then
-                x = APIt.ZAZVfyPwd(init_form.hHandle(0), -1, bpasswd)
-                If (x = 0) Then
-                    init_form.bcomusb_flag = 1
+            x = APIt.ZAZOpenDeviceEx(init_form.hHandle, APIt.DEVICE_COM, com_num_i, 2, 2, 0)
+            If (x = APIt.ZAZ_OK) Then
+                x = APIt.ZAZVfyPwd(init_form.hHandle(0), APIt.DevAddr, bpasswd)
+                If (x = APIt.ZAZ_OK) Then
+                    init_form.bcomusb_flag = APIt.DEVICE_COM
                     Exit For
                 Else
                     APIt.ZAZCloseDeviceEx(init_form.hHandle(0))
                 End If
             End If
-            x = APIt.ZAZOpenDeviceEx(init_form.hHandle, 1, com_num_i, 12, 2, 0)
-            If (x = 0) Then
-                x = APIt.ZAZVfyPwd(init_form.hHandle(0), -1, bpasswd)
-                If (x = 0) Then
-                    init_form.bcomusb_flag = 1
+            x = APIt.ZAZOpenDeviceEx(init_form.hHandle, APIt.DEVICE_COM, com_num_i, 12, 2, 0)
+            If (x = APIt.ZAZ_OK) Then
+                x = APIt.ZAZVfyPwd(init_form.hHandle(0), APIt.DevAddr, bpasswd)
+                If (x = APIt.ZAZ_OK) Then
+                    init_form.bcomusb_flag = APIt.DEVICE_COM
                     Exit For
                 Else
                     APIt.ZAZCloseDeviceEx(init_form.hHandle(0))
@@ -115,19 +115,19 @@ Public Class Demo
 open_end:
         ' The flag is 0 for driver USB, 2 for driverless USB and 1 for serial. Any other value is
         ' reported as failure.
-        If (init_form.bcomusb_flag = 0) Then
+        If (init_form.bcomusb_flag = APIt.DEVICE_USB) Then
             If (init_form.language = 0) Then
                 text = "打开有驱USB通信成功!" + ChrW(&H221A) + ControlChars.NewLine + "传感器类型:" + init_form.finger_type
             Else
                 text = "Finger Sensor Ready"
             End If
-        ElseIf (init_form.bcomusb_flag = 2) Then
+        ElseIf (init_form.bcomusb_flag = APIt.DEVICE_UDisk) Then
             If (init_form.language = 0) Then
                 text = "打开无驱USB通信成功!" + ChrW(&H221A) + ControlChars.NewLine + "传感器类型:" + init_form.finger_type
             Else
                 text = "Finger Sensor Ready"
             End If
-        ElseIf (init_form.bcomusb_flag = 1) Then
+        ElseIf (init_form.bcomusb_flag = APIt.DEVICE_COM) Then
             If (init_form.language = 0) Then
                 text = "打开以串口通信成功!" + ChrW(&H221A) + ControlChars.NewLine + "传感器类型:" + init_form.finger_type
             Else
@@ -179,20 +179,20 @@ open_end:
 
 #Region "Get_Image"
     Public Sub get_img(lxflag As Boolean)
-        Dim x As Integer = 2
+        Dim x As Integer = APIt.ZAZ_NO_FINGER
         Dim time As Long = 0
         ' One byte per pixel for a 256 by 288 image gives 73728 bytes, indexes 0 to 73727.
         Dim bmp_data(0 To 73727) As Byte '256*288
         Dim bit As Integer
         Do
-            x = 2
+            x = APIt.ZAZ_NO_FINGER
             Dim text As String = "Please put your finger to sensor!"
             label_msg_sz(text)
             ' ZAZGetImage returns 2 while no finger is present, so polling continues every 10 mS.
             ' Any other code, success or error, leaves the loop.
-            While (x = 2)
+            While (x = APIt.ZAZ_NO_FINGER)
                 time = Val(DateTime.Now.Millisecond)
-                x = APIt.ZAZGetImage(init_form.hHandle(0), -1)
+                x = APIt.ZAZGetImage(init_form.hHandle(0), APIt.DevAddr)
                 ' Millisecond wraps every second, so one wrap is undone by adding 1000: a start of
                 ' 950 and an end of 20 give -930, corrected to 70 mS. A call lasting a second or
                 ' more is misreported, and only the last poll is timed.
@@ -203,7 +203,7 @@ open_end:
                 Threading.Thread.Sleep(10)
             End While
 
-            If (x <> 0) Then
+            If (x <> APIt.ZAZ_OK) Then
                 text = APIt.ZAZErr2Str(x)
                 label_msg_sz(text)
                 thread1.Abort()
@@ -211,8 +211,8 @@ open_end:
             End If
             text = "Finger Data transfering...!"
             label_msg_sz(text)
-            x = APIt.ZAZUpImage(init_form.hHandle(0), -1, bmp_data, bit)
-            If (x <> 0) Then
+            x = APIt.ZAZUpImage(init_form.hHandle(0), APIt.DevAddr, bmp_data, bit)
+            If (x <> APIt.ZAZ_OK) Then
                 text = APIt.ZAZErr2Str(x)
                 label_msg_sz(text)
                 thread1.Abort()
@@ -220,7 +220,7 @@ open_end:
             End If
 
             x = APIt.ZAZShowFingerData(init_form.img_handle, bmp_data)
-            If (x <> 0) Then
+            If (x <> APIt.ZAZ_OK) Then
                 text = APIt.ZAZErr2Str(x)
                 label_msg_sz(text)
                 thread1.Abort()
@@ -251,7 +251,7 @@ open_end:
 
 #Region "Serach_finger"
     Public Sub search_finger()
-        Dim x As Integer = 2
+        Dim x As Integer = APIt.ZAZ_NO_FINGER
         Dim bmp_data(0 To 73727) As Byte
         Dim score As Integer
         Dim bit As Integer
@@ -272,15 +272,15 @@ open_end:
             button_status(False)
             button_status_sz(Button3, False)
             label_msg_sz(text)
-            x = 2
-            While x = 2
-                x = APIt.ZAZGetImage(init_form.hHandle(0), -1)
+            x = APIt.ZAZ_NO_FINGER
+            While x = APIt.ZAZ_NO_FINGER
+                x = APIt.ZAZGetImage(init_form.hHandle(0), APIt.DevAddr)
                 Threading.Thread.Sleep(10)
             End While
-            If (x = 0) Then
+            If (x = APIt.ZAZ_OK) Then
                 If init_form.form_display_img = True Then
-                    x = APIt.ZAZUpImage(init_form.hHandle(0), -1, bmp_data, bit)
-                    If (x <> 0) Then
+                    x = APIt.ZAZUpImage(init_form.hHandle(0), APIt.DevAddr, bmp_data, bit)
+                    If (x <> APIt.ZAZ_OK) Then
                         GoTo open_end
                     End If
                     If init_form.language = 0 Then
@@ -290,14 +290,14 @@ open_end:
                     End If
                     label_msg_sz(text)
                     x = APIt.ZAZShowFingerData(init_form.img_handle, bmp_data)
-                    If (x <> 0) Then
+                    If (x <> APIt.ZAZ_OK) Then
                         GoTo open_end
                     End If
                     Threading.Thread.Sleep(10)
                 End If
 
-                x = APIt.ZAZGenChar(init_form.hHandle(0), -1, 1)
-                If (x = 0) Then
+                x = APIt.ZAZGenChar(init_form.hHandle(0), APIt.DevAddr, APIt.CHAR_BUFFER_A)
+                If (x = APIt.ZAZ_OK) Then
                     If init_form.language = 0 Then
                         text = "图像录入成功,搜索中…… "
                     Else
@@ -308,12 +308,12 @@ open_end:
                     time = Val(DateTime.Now.Millisecond)
                     ' The search runs against feature buffer 1, filled by ZAZGenChar above,
                     ' starting at page 0 and covering DataBaseSize entries.
-                    x = APIt.ZAZHighSpeedSearch(init_form.hHandle(0), -1, 1, 0, init_form.DataBaseSize, fingerid, score)
+                    x = APIt.ZAZHighSpeedSearch(init_form.hHandle(0), APIt.DevAddr, APIt.CHAR_BUFFER_A, 0, init_form.DataBaseSize, fingerid, score)
                     time = Val(DateTime.Now.Millisecond) - time
                     If time < 0 Then
                         time = time + 1000
                     End If
-                    If (x = 0) Then
+                    If (x = APIt.ZAZ_OK) Then
                         If init_form.language = 0 Then
                             text = "找到相同手指！" & ChrW(&H221A) & "FingerID=" & fingerid & ControlChars.NewLine & "用时: " & time & "毫秒" & ControlChars.NewLine & "得分:" & score & ""
                             ' With language 0 the match is stored and lxflag cleared, so the loop
@@ -334,7 +334,7 @@ open_end:
                             Exit Sub
                         End If
                         label_msg_sz(text)
-                        x = APIt.ZAZSetledsound(init_form.hHandle(0), -1, 0, &HFE, &HFE, &H80, 8)
+                        x = APIt.ZAZSetledsound(init_form.hHandle(0), APIt.DevAddr, 0, &HFE, &HFE, &H80, 8)
                     Else
                         If init_form.language = 0 Then
                             text = "没有找到相同的手指！" & ControlChars.NewLine & "用时: " & time & "毫秒"
@@ -342,7 +342,7 @@ open_end:
                             text = "Not find same finger！"
                         End If
                         label_msg_sz(text)
-                        x = APIt.ZAZSetledsound(init_form.hHandle(0), -1, &HAA, 0, &HAA, &H80, 8)
+                        x = APIt.ZAZSetledsound(init_form.hHandle(0), APIt.DevAddr, &HAA, 0, &HAA, &H80, 8)
                     End If
                     ' Button3 sets lxflag to True, so scanning repeats every 500 mS until a match
                     ' is found or the form closes.
@@ -359,7 +359,7 @@ open_end:
 open_end:
                 text = APIt.ZAZErr2Str(x)
                 label_msg_sz(text)
-                x = APIt.ZAZSetledsound(init_form.hHandle(0), -1, &HAA, 0, &HAA, &H80, 8)
+                x = APIt.ZAZSetledsound(init_form.hHandle(0), APIt.DevAddr, &HAA, 0, &HAA, &H80, 8)
                 button_status(True)
                 thread4.Abort()
                 Exit Sub
@@ -395,8 +395,8 @@ open_end:
 
         temp3 = ""
 
-        nRet = APIt.ZAZReadInfPage(init_form.hHandle(0), -1, buffer)
-        If (nRet <> 0) Then
+        nRet = APIt.ZAZReadInfPage(init_form.hHandle(0), APIt.DevAddr, buffer)
+        If (nRet <> APIt.ZAZ_OK) Then
             temp = APIt.ZAZErr2Str(nRet)
             label_msg_sz(temp)
         Else

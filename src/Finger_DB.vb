@@ -49,7 +49,7 @@ Public Class Finger_DB
     End Sub
 
     Public Sub get_img(ByVal lxflag As Boolean)
-        Dim i As Integer : i = 2 : Dim iLength As Integer
+        Dim i As Integer : i = ZAZ_NO_FINGER : Dim iLength As Integer
         ' 73728 bytes, one per pixel of a 256 x 288 image, the same size as PictureBox1.
         Dim my_imgb(73727) As Byte
         ' Capture buttons stay disabled until the series ends or is cancelled.
@@ -57,14 +57,14 @@ Public Class Finger_DB
 
         Do
             Dim imgnummsg As String
-            i = 2
+            i = ZAZ_NO_FINGER
             '获取指纹图像
-            While (i = 2) 'there is no finger
-                i = ZAZGetImage(hHandle(0), &HFFFFFFFF)  'hHandle(0)---first usb
+            While (i = ZAZ_NO_FINGER) 'there is no finger
+                i = ZAZGetImage(hHandle(0), DevAddr)  'hHandle(0)---first usb
                 Thread.Sleep(1)
             End While
             '读取指纹图像
-            i = ZAZUpImage(hHandle(0), &HFFFFFFFF, my_imgb, iLength)
+            i = ZAZUpImage(hHandle(0), DevAddr, my_imgb, iLength)
             '显示指纹图像
             i = ZAZShowFingerData(my_handle, my_imgb)
             '保存指纹图像

@@ -17,11 +17,11 @@ Public Class padtext
             Exit Sub
         End If
         temp = Val(TextBox1.Text)
-        status = APIt.ZAZReadInfo(hHandle(0), -1, temp, data)
+        status = APIt.ZAZReadInfo(hHandle(0), APIt.DevAddr, temp, data)
         TextBox2.Text = ""
         Label4.Text = ""
         ' Any nonzero status leaves the content and status boxes empty, with no message.
-        If (status <> 0) Then
+        If (status <> APIt.ZAZ_OK) Then
             Exit Sub
         Else
             Dim i As Integer
@@ -144,9 +144,9 @@ Public Class padtext
             str = Val(TextBox1.Text)
 
             ' Bytes not filled from the input keep their default of zero.
-            status = APIt.ZAZWriteInfo(hHandle(0), -1, CInt(str), data)
+            status = APIt.ZAZWriteInfo(hHandle(0), APIt.DevAddr, CInt(str), data)
             Label4.Text = ""
-            If (status <> 0) Then
+            If (status <> APIt.ZAZ_OK) Then
                 Exit Sub
             Else
                 If language = 0 Then
