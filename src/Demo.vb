@@ -191,12 +191,12 @@ open_end:
             ' ZAZGetImage returns 2 while no finger is present, so polling continues every 10 mS.
             ' Any other code, success or error, leaves the loop.
             While (x = APIt.ZAZ_NO_FINGER)
-                time = Val(DateTime.Now.Millisecond)
+                time = DateTime.Now.Millisecond
                 x = APIt.ZAZGetImage(init_form.hHandle(0), APIt.DevAddr)
                 ' Millisecond wraps every second, so one wrap is undone by adding 1000: a start of
                 ' 950 and an end of 20 give -930, corrected to 70 mS. A call lasting a second or
                 ' more is misreported, and only the last poll is timed.
-                time = Val(DateTime.Now.Millisecond) - time
+                time = DateTime.Now.Millisecond - time
                 If time < 0 Then
                     time = time + 1000
                 End If
@@ -305,11 +305,11 @@ open_end:
                     End If
                     label_msg_sz(text)
                     Threading.Thread.Sleep(10)
-                    time = Val(DateTime.Now.Millisecond)
+                    time = DateTime.Now.Millisecond
                     ' The search runs against feature buffer 1, filled by ZAZGenChar above,
                     ' starting at page 0 and covering DataBaseSize entries.
                     x = APIt.ZAZHighSpeedSearch(init_form.hHandle(0), APIt.DevAddr, APIt.CHAR_BUFFER_A, 0, init_form.DataBaseSize, fingerid, score)
-                    time = Val(DateTime.Now.Millisecond) - time
+                    time = DateTime.Now.Millisecond - time
                     If time < 0 Then
                         time = time + 1000
                     End If
@@ -324,7 +324,7 @@ open_end:
                             text = "Finger found! FingerID=" & fingerid & ControlChars.NewLine
                             init_form.Imgarray = bmp_data
                             init_form.imghaveflag = True
-                            init_form.bioid = fingerid & ControlChars.NewLine
+                            init_form.bioid = fingerid
 
                             label_msg_sz(text)
                             ' button_status clears imghaveflag, so the flag set just above is
@@ -389,11 +389,6 @@ open_end:
         Dim nRet As Integer = 255
         Dim buffer(512) As Byte
         Dim temp As String
-        Dim temp1 As String
-        Dim temp2 As String
-        Dim temp3 As String
-
-        temp3 = ""
 
         nRet = APIt.ZAZReadInfPage(init_form.hHandle(0), APIt.DevAddr, buffer)
         If (nRet <> APIt.ZAZ_OK) Then
@@ -402,7 +397,7 @@ open_end:
         Else
             ' Fields in the info page are big-endian 16-bit pairs. Bytes 4 and 5 as 3 and 232 give
             ' a database size of 1000.
-            init_form.DataBaseSize = buffer(4) * 256 + buffer(5) & ControlChars.NewLine
+            init_form.DataBaseSize = buffer(4) * 256 + buffer(5)
             temp = init_form.handiofo_temp1 & init_form.DataBaseSize & ControlChars.NewLine
 
             temp = temp + init_form.handiofo_temp2 & buffer(6) * 256 + buffer(7) & ControlChars.NewLine
@@ -418,23 +413,18 @@ open_end:
 
             ' Bytes 28 to 35 and 36 to 43 are read as 8-character ASCII texts, and bytes 44 to 50
             ' as a 7-character text.
-            temp = temp + init_form.handiofo_temp4 + CStr((Chr(Int(buffer(28)))) + (Chr(Int(buffer(29)))) + (Chr(Int(buffer(30)))) + (Chr(Int(buffer(31)))) + _
-              (Chr(Int(buffer(32)))) + (Chr(Int(buffer(33)))) + (Chr(Int(buffer(34)))) + (Chr(Int(buffer(35))))) & ControlChars.NewLine
+            temp = temp + init_form.handiofo_temp4 + Chr(buffer(28)) + Chr(buffer(29)) + Chr(buffer(30)) + Chr(buffer(31)) + _
+              Chr(buffer(32)) + Chr(buffer(33)) + Chr(buffer(34)) + Chr(buffer(35)) & ControlChars.NewLine
 
-            temp = temp + init_form.handiofo_temp5 + CStr((Chr(Int(buffer(36)))) + (Chr(Int(buffer(37)))) + (Chr(Int(buffer(38)))) + (Chr(Int(buffer(39)))) + _
-              (Chr(Int(buffer(40)))) + (Chr(Int(buffer(41)))) + (Chr(Int(buffer(42)))) + (Chr(Int(buffer(43))))) & ControlChars.NewLine
+            temp = temp + init_form.handiofo_temp5 + Chr(buffer(36)) + Chr(buffer(37)) + Chr(buffer(38)) + Chr(buffer(39)) + _
+              Chr(buffer(40)) + Chr(buffer(41)) + Chr(buffer(42)) + Chr(buffer(43)) & ControlChars.NewLine
 
-            temp = temp + init_form.handiofo_temp6 + CStr((Chr(Int(buffer(44)))) + (Chr(Int(buffer(45)))) + (Chr(Int(buffer(46)))) + (Chr(Int(buffer(47)))) + _
-              (Chr(Int(buffer(48)))) + (Chr(Int(buffer(49)))) + (Chr(Int(buffer(50)))))
+            temp = temp + init_form.handiofo_temp6 + Chr(buffer(44)) + Chr(buffer(45)) + Chr(buffer(46)) + Chr(buffer(47)) + _
+              Chr(buffer(48)) + Chr(buffer(49)) + Chr(buffer(50))
 
-            temp1 = (Math.Pow(2, buffer(12) * 256 + buffer(13)) * 32).ToString + "Bytes"
-            temp2 = CInt((buffer(14) * 256 + buffer(15)) * 9600)
-            temp3 = CInt(buffer(6) * 256 + buffer(7))
-
-            Dim thread_combox1 As New thread_combox_my
-            init_form.level = Val(temp3)
-            init_form.SPackSize = temp1
-            init_form.SBaud = temp2
+            init_form.level = buffer(6) * 256 + buffer(7)
+            init_form.SPackSize = (Math.Pow(2, buffer(12) * 256 + buffer(13)) * 32).ToString + "Bytes"
+            init_form.SBaud = (buffer(14) * 256 + buffer(15)) * 9600
         End If
     End Sub
 #End Region

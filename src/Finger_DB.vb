@@ -97,9 +97,7 @@ Public Class Finger_DB
         dlg.Description = "请选择一个文件夹"
         dlg.RootFolder = Environment.SpecialFolder.MyComputer
         dlg.SelectedPath = Application.StartupPath
-        Dim istrue As Boolean
-        istrue = dlg.ShowDialog() = Windows.Forms.DialogResult.OK
-        If istrue = True Then
+        If dlg.ShowDialog() = Windows.Forms.DialogResult.OK Then
             TextBox2.Text = dlg.SelectedPath
             my_path = TextBox2.Text
         End If

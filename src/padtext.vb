@@ -26,19 +26,16 @@ Public Class padtext
         Else
             Dim i As Integer
             For i = 0 To 31
-                If (Val(data(i) <= &HF)) Then
+                If (data(i) <= &HF) Then
                     TextBox2.Text = TextBox2.Text & "0"
                 End If
                 ' Each byte becomes two uppercase hex digits and a space, so 10 shows as "0A ".
                 TextBox2.Text = TextBox2.Text & UCase(Format(data(i), "x")) & " "
             Next
-            Dim Temp_status As String
             If language = 0 Then
-                Temp_status = "状态："
-                Label4.Text = Temp_status + "读取成功"
+                Label4.Text = "状态：读取成功"
             Else
-                Temp_status = "status："
-                Label4.Text = Temp_status + "read success"
+                Label4.Text = "status：read success"
             End If
         End If
 
@@ -62,14 +59,10 @@ Public Class padtext
         Dim tempStr() As String
         Dim iLen As Integer
         Dim intvalue() As Integer
-        Dim Num As Integer
         Dim Num_700 As Integer
         Dim Num_001 As Integer
         Dim data(0 To 32) As Byte
-        Dim data_test(0 To 32) As Char
-        Dim Temp_1 As String
         Dim rule_str As New Regex("[A-Fa-f0-9]+$")
-        Dim Temp_val As Boolean
         If (Not IsNumeric(TextBox1.Text) OrElse TextBox1.Text < 0 OrElse TextBox1.Text > 15) Then
             If language = 0 Then
                 MsgBox("请输入0-15之间的整数")
@@ -104,7 +97,6 @@ Public Class padtext
             ReDim intvalue(0 To iLen)
             Dim m As System.Text.RegularExpressions.Match
             Dim h As Integer
-            Dim n As Integer
             ' Every token must be exactly two hex digits, because a one-digit token has no second
             ' character to match. Any failure jumps to the format message and nothing is written.
             For h = 0 To iLen - 1
@@ -113,8 +105,7 @@ Public Class padtext
                     LSet(tempStr(h), 2)
                     str = Mid(tempStr(h), 1, 1)
                     m = rule_str.Match(str)
-                    Temp_val = m.Success
-                    If (Temp_val = False) Then
+                    If (m.Success = False) Then
 
                         GoTo theend_2
                     Else
@@ -124,8 +115,7 @@ Public Class padtext
 
                     str = Mid(tempStr(h), 2, 1)
                     m = rule_str.Match(str)
-                    Temp_val = m.Success
-                    If (Temp_val = False) Then
+                    If (m.Success = False) Then
                         GoTo theend_2
                     Else
                         Num_001 = asc_to_hex(Asc(str))
@@ -150,11 +140,9 @@ Public Class padtext
                 Exit Sub
             Else
                 If language = 0 Then
-                    Temp_1 = "状态："
-                    Label4.Text = Temp_1 + "写入成功"
+                    Label4.Text = "状态：写入成功"
                 Else
-                    Temp_1 = "status："
-                    Label4.Text = Temp_1 + "write success"
+                    Label4.Text = "status：write success"
                 End If
                 Exit Sub
             End If
