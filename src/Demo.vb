@@ -175,7 +175,7 @@ open_end:
     End Sub
 
     Private Delegate Sub label_msg(ByVal Target As Label, ByVal Text As String)
-    Private Delegate Sub buttton_en(ByVal Target As Button, ByVal Text As Boolean)
+    Private Delegate Sub buttton_en(ByVal Target As Button, ByVal Enable As Boolean)
 
 #Region "Get_Image"
     Public Sub get_img(lxflag As Boolean)
@@ -281,7 +281,7 @@ open_end:
                 If init_form.form_display_img = True Then
                     x = APIt.ZAZUpImage(init_form.hHandle(0), APIt.DevAddr, bmp_data, bit)
                     If (x <> APIt.ZAZ_OK) Then
-                        GoTo open_end
+                        GoTo search_error
                     End If
                     If init_form.language = 0 Then
                         text = "图像录入成功！" + ControlChars.NewLine + "正在上传...!"
@@ -291,7 +291,7 @@ open_end:
                     label_msg_sz(text)
                     x = APIt.ZAZShowFingerData(init_form.img_handle, bmp_data)
                     If (x <> APIt.ZAZ_OK) Then
-                        GoTo open_end
+                        GoTo search_error
                     End If
                     Threading.Thread.Sleep(10)
                 End If
@@ -351,12 +351,12 @@ open_end:
                     End If
                     Threading.Thread.Sleep(500)
                 Else
-                    GoTo open_end
+                    GoTo search_error
                 End If
             Else
 ' This is the shared exit for capture, upload, display and feature errors. It shows the device
 ' error text, re-enables the buttons and ends the thread.
-open_end:
+search_error:
                 text = APIt.ZAZErr2Str(x)
                 label_msg_sz(text)
                 x = APIt.ZAZSetledsound(init_form.hHandle(0), APIt.DevAddr, &HAA, 0, &HAA, &H80, 8)
@@ -371,8 +371,8 @@ open_end:
         Exit Sub
     End Sub
 
-    Private Sub Upstatusbutton(ByVal Target As Button, ByVal Text As Boolean)
-        Target.Enabled = Text
+    Private Sub Upstatusbutton(ByVal Target As Button, ByVal Enable As Boolean)
+        Target.Enabled = Enable
     End Sub
     Private Sub button_status(ByVal tt As Boolean)
         button_status_sz(Button1, tt)

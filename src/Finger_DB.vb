@@ -11,7 +11,7 @@ Public Class Finger_DB
     Private thread_wt_button As New buttton_en(AddressOf Upstatusbutton)
 
     Private Delegate Sub textbox_msg(ByVal Target As System.Windows.Forms.TextBox, ByVal Text As String)
-    Private Delegate Sub buttton_en(ByVal Target As Button, ByVal Text As Boolean)
+    Private Delegate Sub buttton_en(ByVal Target As Button, ByVal Enable As Boolean)
 
     Private Sub Finger_DB_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         thread1.Abort()
@@ -82,7 +82,7 @@ Public Class Finger_DB
             ' writing it back to img_num_lx makes the next pass save under the next number.
             imgnummsg = imgnummsg + 1
             imgnummsg = imgnummsg.Trim.PadLeft(6, "0")
-            label_msg_sz(imgnummsg)
+            textbox_msg_sz(imgnummsg)
             Thread.Sleep(200)
             my_count = my_count - 1
         Loop While my_count > 0
@@ -112,15 +112,15 @@ Public Class Finger_DB
         Target.Text = Text
     End Sub
 
-    Private Sub label_msg_sz(ByVal tt As String)
+    Private Sub textbox_msg_sz(ByVal tt As String)
         ' get_img runs on the capture thread, so controls are changed through Invoke on the thread
         ' that created them.
         img_num_lx.Invoke(thread_wt_textbox, New Object() {img_num_lx, tt})
     End Sub
 
     '用委托的方式进行更新
-    Private Sub Upstatusbutton(ByVal Target As Button, ByVal Text As Boolean)
-        Target.Enabled = Text
+    Private Sub Upstatusbutton(ByVal Target As Button, ByVal Enable As Boolean)
+        Target.Enabled = Enable
     End Sub
 
     Private Sub button_status(ByVal tt As Boolean)

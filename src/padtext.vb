@@ -59,8 +59,8 @@ Public Class padtext
         Dim tempStr() As String
         Dim iLen As Integer
         Dim intvalue() As Integer
-        Dim Num_700 As Integer
-        Dim Num_001 As Integer
+        Dim high_nibble As Integer
+        Dim low_nibble As Integer
         Dim data(0 To 32) As Byte
         Dim rule_str As New Regex("[A-Fa-f0-9]+$")
         If (Not IsNumeric(TextBox1.Text) OrElse TextBox1.Text < 0 OrElse TextBox1.Text > 15) Then
@@ -110,7 +110,7 @@ Public Class padtext
                         GoTo theend_2
                     Else
                         ' The first digit is the high nibble: "A5" gives 10 * 16 + 5 = 165.
-                        Num_700 = asc_to_hex(Asc(str)) * 16
+                        high_nibble = asc_to_hex(Asc(str)) * 16
                     End If
 
                     str = Mid(tempStr(h), 2, 1)
@@ -118,11 +118,11 @@ Public Class padtext
                     If (m.Success = False) Then
                         GoTo theend_2
                     Else
-                        Num_001 = asc_to_hex(Asc(str))
+                        low_nibble = asc_to_hex(Asc(str))
                     End If
 
 
-                    intvalue(h) = Num_700 + Num_001
+                    intvalue(h) = high_nibble + low_nibble
 
 
                     data(h) = CByte(intvalue(h))
