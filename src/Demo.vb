@@ -315,7 +315,7 @@ open_end:
                     End If
                     If (x = APIt.ZAZ_OK) Then
                         If init_form.language = 0 Then
-                            text = "找到相同手指！" & ChrW(&H221A) & "FingerID=" & fingerid & ControlChars.NewLine & "用时: " & time & "毫秒" & ControlChars.NewLine & "得分:" & score & ""
+                            text = "找到相同手指！" & ChrW(&H221A) & "FingerID=" & fingerid & ControlChars.NewLine & "用时: " & time & "毫秒" & ControlChars.NewLine & "得分:" & score
                             ' With language 0 the match is stored and lxflag cleared, so the loop
                             ' ends below once the match is shown.
                             init_form.bioid = fingerid

@@ -131,10 +131,8 @@ Public Class padtext
                 End If
             Next
 
-            str = Val(TextBox1.Text)
-
             ' Bytes not filled from the input keep their default of zero.
-            status = APIt.ZAZWriteInfo(hHandle(0), APIt.DevAddr, CInt(str), data)
+            status = APIt.ZAZWriteInfo(hHandle(0), APIt.DevAddr, Val(TextBox1.Text), data)
             Label4.Text = ""
             If (status <> APIt.ZAZ_OK) Then
                 Exit Sub
